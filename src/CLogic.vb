@@ -153,6 +153,8 @@ Public Class CLogic
         'IDと英語は編集不可
         frm.Dgv.Columns(0).ReadOnly = True
         frm.Dgv.Columns(1).ReadOnly = True
+        frm.Dgv.Columns(2).ReadOnly = False
+        frm.Dgv.Columns(3).ReadOnly = False
 
         'nullの場合に表示される文字列
         frm.Dgv.Columns(2).DefaultCellStyle.NullValue = "（変更前文字列を使用する）"

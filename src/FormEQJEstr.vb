@@ -12,7 +12,7 @@ Public Class FormEQJEstr   'Strings
     ''' Entries before intActionIndex are applied and entries from it onward can be redone, so 0
     ''' &lt;= intActionIndex &lt;= alAction.Count.
     ''' </summary>
-    Public alAction As ArrayList   '「操作履歴」全件(元に戻す/やり直し用を含む)
+    Public alAction As New ArrayList   '「操作履歴」全件(元に戻す/やり直し用を含む)
     Public intActionIndex As Int32  '操作履歴インデックス変数
 
     Public dgvcsNothing As DataGridViewCellStyle   'StyleNoting DefaultCellStyle
@@ -235,6 +235,8 @@ Public Class FormEQJEstr   'Strings
 
 
     Private Sub Dgv_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles Dgv.CellBeginEdit
+        ' Under Mono a Ctrl shortcut such as Ctrl+Z or Ctrl+U would also open the editor.
+        If (ModifierKeys And Keys.Control) = Keys.Control Then e.Cancel = True : Exit Sub
         '変更後文字列 背景色切換
         Me.Dgv.CurrentCell.Style = Me.dgvcsCustomized
     End Sub
