@@ -136,6 +136,10 @@ Public Class JobTests
 
     <Fact>
     Public Sub Menus_EnableWhatFitsCellAndHistory()
+        Dim blank As FormEQJEstr = Open(Nothing)
+        blank.編集ToolStripMenuItem.ShowDropDown()
+        Assert.False(blank.編集_元に戻すToolStripMenuItem.Enabled)
+        blank.編集ToolStripMenuItem.HideDropDown()
         Dim frm As FormEQJEstr = Open(dir)
         frm.ファイルToolStripMenuItem.ShowDropDown()
         Assert.True(frm.ファイル_EQJEc用文字列定義ファイルの更新ToolStripMenuItem.Enabled)
