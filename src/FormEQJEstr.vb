@@ -235,8 +235,6 @@ Public Class FormEQJEstr   'Strings
 
 
     Private Sub Dgv_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles Dgv.CellBeginEdit
-        ' Under Mono a Ctrl shortcut such as Ctrl+Z or Ctrl+U would also open the editor.
-        If (ModifierKeys And Keys.Control) = Keys.Control Then e.Cancel = True : Exit Sub
         '変更後文字列 背景色切換
         Me.Dgv.CurrentCell.Style = Me.dgvcsCustomized
     End Sub
