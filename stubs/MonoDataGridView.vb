@@ -6,9 +6,10 @@
 Partial Class FormEQJEstr
     Private ttMonoCell As New ToolTip
     Private keyMonoCtrl As Keys
+    Private Shared ReadOnly blMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
 
     Private Sub Dgv_CellMouseEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles Dgv.CellMouseEnter
-        If Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        If Not blMono Then Exit Sub
         Dim args As DataGridViewCellToolTipTextNeededEventArgs = CType(Activator.CreateInstance(GetType(DataGridViewCellToolTipTextNeededEventArgs), _
             Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, New Object() {"", e.RowIndex, e.ColumnIndex}, Nothing), _
             DataGridViewCellToolTipTextNeededEventArgs)
@@ -18,24 +19,24 @@ Partial Class FormEQJEstr
     End Sub
 
     Private Sub Dgv_CellMouseClick(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles Dgv.CellMouseClick
-        If Type.GetType("Mono.Runtime") Is Nothing Or e.Button <> MouseButtons.Right Then Exit Sub
+        If Not blMono Or e.Button <> MouseButtons.Right Then Exit Sub
         Dim args As New DataGridViewCellContextMenuStripNeededEventArgs(e.ColumnIndex, e.RowIndex)
         Dgv_CellContextMenuStripNeeded(sender, args)
         If args.ContextMenuStrip IsNot Nothing Then args.ContextMenuStrip.Show(Dgv, Dgv.PointToClient(Cursor.Position))
     End Sub
 
     Private Sub Dgv_CellMouseDown(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles Dgv.CellMouseDown
-        If Type.GetType("Mono.Runtime") IsNot Nothing And Not Dgv.ContainsFocus Then Dgv.Focus()
+        If blMono And Not Dgv.ContainsFocus Then Dgv.Focus()
     End Sub
 
     Private Sub Dgv_CellBeginEditMono(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs) Handles Dgv.CellBeginEdit
-        If Type.GetType("Mono.Runtime") IsNot Nothing And ((ModifierKeys And Keys.Control) = Keys.Control Or keyMonoCtrl <> Keys.None _
+        If blMono And ((ModifierKeys And Keys.Control) = Keys.Control Or keyMonoCtrl <> Keys.None _
             Or (MouseButtons And MouseButtons.Right) = MouseButtons.Right) Then e.Cancel = True
     End Sub
 
     ' Mono may see Ctrl released before the shortcut's key comes up, and begins an edit on that key-up.
     Private Sub Dgv_KeyDownMono(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Dgv.KeyDown
-        If Type.GetType("Mono.Runtime") Is Nothing Or Not e.Control Then Exit Sub
+        If Not blMono Or Not e.Control Then Exit Sub
         keyMonoCtrl = e.KeyCode
         If e.KeyCode = Keys.C Then Clipboard.SetDataObject(Dgv.GetClipboardContent())
     End Sub
