@@ -18,6 +18,7 @@ Public Class CLogic
         End If
         If entry IsNot Nothing Then
             frm.TextBoxEQIFld.Text = entry.GetValue("path")
+            entry.Close()
         End If
 
         frm.ButtonStartMerge.Select()

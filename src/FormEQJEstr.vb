@@ -202,7 +202,9 @@ Public Class FormEQJEstr   'Strings
         End If
 
         '背景の描画（FillRectangle）
-        e.Graphics.FillRectangle(New SolidBrush(dgvcs.BackColor), e.CellBounds)
+        Using sbBack As New SolidBrush(dgvcs.BackColor)
+            e.Graphics.FillRectangle(sbBack, e.CellBounds)
+        End Using
 
         'セルの外観に影響しない描画項目は標準のセル描画機能を利用する
         e.Paint(e.CellBounds, DataGridViewPaintParts.Border)
@@ -309,9 +311,13 @@ Public Class FormEQJEstr   'Strings
     Private Sub Dgv_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Dgv.KeyDown
 
         ' Redo is Ctrl+U, matching the menu's shortcut text.
+        ' Paste and Delete, like the menus, act only on a current 変更後文字列 or ATｷｰﾜｰﾄﾞ cell.
+        Dim blEditable As Boolean = Not Me.Dgv.CurrentCell Is Nothing _
+                AndAlso (Me.Dgv.CurrentCell.ColumnIndex = 2 Or Me.Dgv.CurrentCell.ColumnIndex = 3)
         If (e.Modifiers And Keys.Control) = Keys.Control And e.KeyCode = Keys.V Then  '貼り付け
-            CLogic.PasteCellValue(Me.Dgv)
+            If blEditable Then CLogic.PasteCellValue(Me.Dgv)
         ElseIf e.KeyCode = Keys.Delete Then                                         '削除
+            If Not blEditable Then Exit Sub
             ' Setting Nothing raises CellValueChanged, so the delete is recorded for undo.
             Me.Dgv.CurrentCell.Value = Nothing
         ElseIf (e.Modifiers And Keys.Control) = Keys.Control And e.KeyCode = Keys.Z Then    'Undo

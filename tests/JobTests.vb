@@ -123,6 +123,16 @@ Public Class JobTests
         Raise(frm.Dgv, "OnKeyDown", New KeyEventArgs(Keys.Delete))
         Assert.Null(frm.Dgv(3, 1).Value)
         Assert.Equal(3, frm.intActionIndex)
+        ' Delete and Ctrl+V leave the ID and English columns alone, and need a current cell.
+        Clipboard.SetText("7")
+        frm.Dgv.CurrentCell = frm.Dgv(0, 1)
+        Raise(frm.Dgv, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+        Raise(frm.Dgv, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.V))
+        Assert.Equal(2, frm.Dgv(0, 1).Value)
+        frm.Dgv.CurrentCell = Nothing
+        Raise(frm.Dgv, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+        Raise(frm.Dgv, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.V))
+        Assert.Equal(3, frm.intActionIndex)
     End Sub
 
     <Fact>
