@@ -311,24 +311,20 @@ Public Class FormEQJEstr   'Strings
     Private Sub Dgv_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Dgv.KeyDown
 
         ' Redo is Ctrl+U, matching the menu's shortcut text.
-        ' Paste and Delete, like the menus, act only on a current 変更後文字列 or ATｷｰﾜｰﾄﾞ cell.
+        ' Paste, Delete and cut, like the menus, act only on a current 変更後文字列 or ATｷｰﾜｰﾄﾞ cell.
         Dim blEditable As Boolean = Not Me.Dgv.CurrentCell Is Nothing _
                 AndAlso (Me.Dgv.CurrentCell.ColumnIndex = 2 Or Me.Dgv.CurrentCell.ColumnIndex = 3)
         If (e.Modifiers And Keys.Control) = Keys.Control And e.KeyCode = Keys.V Then  '貼り付け
             If blEditable Then CLogic.PasteCellValue(Me.Dgv)
         ElseIf e.KeyCode = Keys.Delete Then                                         '削除
-            If Not blEditable Then Exit Sub
             ' Setting Nothing raises CellValueChanged, so the delete is recorded for undo.
-            Me.Dgv.CurrentCell.Value = Nothing
+            If blEditable Then Me.Dgv.CurrentCell.Value = Nothing
         ElseIf (e.Modifiers And Keys.Control) = Keys.Control And e.KeyCode = Keys.Z Then    'Undo
             CLogic.Undo(Me)
         ElseIf (e.Modifiers And Keys.Control) = Keys.Control And e.KeyCode = Keys.U Then    'Redo
             CLogic.Redo(Me)
         ElseIf (e.Modifiers And Keys.Control) = Keys.Control And e.KeyCode = Keys.X _
-                AndAlso (Not Me.Dgv.CurrentCell Is Nothing _
-                AndAlso Not Me.Dgv.CurrentCell.Value Is Nothing _
-                AndAlso (Me.Dgv.CurrentCell.ColumnIndex = 2 _
-                    Or Me.Dgv.CurrentCell.ColumnIndex = 3)) Then    'CUT
+                AndAlso blEditable AndAlso Not Me.Dgv.CurrentCell.Value Is Nothing Then    'CUT
             Clipboard.SetText(Me.Dgv.CurrentCell.Value.ToString)
             Me.Dgv.CurrentCell.Value = Nothing
         End If
