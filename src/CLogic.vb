@@ -94,8 +94,8 @@ Public Class CLogic
 
         ' Rows come only from English IDs, in ascending order. Translation or keyword IDs with no
         ' English line are dropped.
-        Dim sdicAT_JP_Base As New SortedDictionary(Of Integer, String)(dicEQStr_US)
-        For Each kvp As KeyValuePair(Of Integer, String) In sdicAT_JP_Base
+        Dim sdicEQStr_US As New SortedDictionary(Of Integer, String)(dicEQStr_US)
+        For Each kvp As KeyValuePair(Of Integer, String) In sdicEQStr_US
             Dim strJP_Base As String, strJP_User As String, strAT_Base As String, strAT_User As String
             If dicEQStr_JP_Base.ContainsKey(kvp.Key) = True Then
                 strJP_Base = dicEQStr_JP_Base(kvp.Key)
@@ -126,7 +126,7 @@ Public Class CLogic
         dicEQStr_JP_User = Nothing
         dicAT_JP_Base = Nothing
         dicAT_JP_User = Nothing
-        sdicAT_JP_Base = Nothing
+        sdicEQStr_US = Nothing
 
         'ガーベッジコレクションを実行
         System.GC.Collect()

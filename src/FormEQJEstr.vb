@@ -19,11 +19,11 @@ Public Class FormEQJEstr   'Strings
     Public dgvcsCustomized As DataGridViewCellStyle
     Public dgvcsCustomizedNothing As DataGridViewCellStyle
 
-    Private Sub FormEQJEmsg_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormEQJEstr_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CLogic.init(Me)
     End Sub
 
-    Private Sub FormEQJEmsg_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub FormEQJEstr_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         ' Until the grid holds its four columns there is no column 3 to resize.
         If Me.Dgv.Columns.Count <> 4 Then Exit Sub
         'リサイズ時に自動列幅合せ
@@ -441,7 +441,7 @@ Public Class FormEQJEstr   'Strings
 
     End Sub
 
-    Private Sub 編集ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 編集ToolStripMenuItem.DropDownOpening
+    Private Sub 編集ToolStripMenuItem_DropDownOpening(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 編集ToolStripMenuItem.DropDownOpening
         'MainMenu　表示設定
         Dim tsiMainMenu As ToolStripItem
 
