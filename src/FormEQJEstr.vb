@@ -96,7 +96,7 @@ Public Class FormEQJEstr   'Strings
             ' Spreads 65 progress steps over the rows, e.g. 130 rows add 0.5 each and the bar
             ' moves about every second row. With no rows the loop does not run, so there is no
             ' division by zero.
-            dblProgress += CDbl(65 / Me.alStrList.Count)
+            dblProgress += 65 / Me.alStrList.Count
             If dblProgress > 1 Then
                 Me.ProgressBar1.Value += 1
                 dblProgress -= 1
@@ -244,7 +244,7 @@ Public Class FormEQJEstr   'Strings
     Private Sub Dgv_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles Dgv.EditingControlShowing
         ' Clears the editor so the column's NullValue placeholder is not taken as typed text.
         If Me.Dgv.CurrentCell.Value Is Nothing Then
-            CType(e.Control, DataGridViewTextBoxEditingControl).Text = ""
+            e.Control.Text = ""
         End If
     End Sub
 
