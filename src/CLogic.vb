@@ -61,35 +61,35 @@ Public Class CLogic
         frm.alStrList = New ArrayList
         frm.sbHeadderMsg = New StringBuilder
         frm.dicPath = New Dictionary(Of Integer, String) '子フォームに渡すためのパスリスト
-        frm.dicPath.Add(0, frm.TextBoxEQIFld.Text + "\eqstr_us.txt") '英語版EqStr(原本となるID管理DIC)
+        frm.dicPath.Add(CConst.PATH_US, frm.TextBoxEQIFld.Text + "\eqstr_us.txt") '英語版EqStr(原本となるID管理DIC)
         ' When this returns, dicPath holds only key 0.
-        If System.IO.File.Exists(frm.dicPath(0)) = False Then Return -1
-        frm.dicPath.Add(1, Application.StartupPath + "\eqstr_jp_base.txt") '製品版日本語EqStr(基準ID管理外)
-        frm.dicPath.Add(2, Application.StartupPath + "\eqstr_jp_user.txt") 'ｶｽﾀﾑ日本語EqStr(ユーザー入力IDによる上書き用)
-        frm.dicPath.Add(3, Application.StartupPath + "\eqstr_jp_baseAT.txt") 'ATｷｰﾜｰﾄﾞ(基準)
-        frm.dicPath.Add(4, Application.StartupPath + "\eqstr_jp_userAT.txt") 'ATｷｰﾜｰﾄﾞ（ユーザー)
-        frm.dicPath.Add(5, frm.TextBoxEQIFld.Text + "\eqstr_jp_temp.txt") '統合後、未反映ID集約用(最終的にはconf\eqstr_en.txtに統合結果を反映するため不要)
-        frm.dicPath.Add(6, frm.TextBoxEQIFld.Text + "\eqstr_jp.txt") '統合後日本語EqStr(最終的にはconf\eqstr_en.txtを書き換える)
-        frm.dicPath.Add(7, frm.TextBoxEQIFld.Text + "\eqstr_jp_back.txt") '上記バックアップ用
-        frm.dicPath.Add(8, frm.TextBoxEQIFld.Text + "\dbstr_us.txt") '英語版DbStr(原本となるID管理DIC)
-        frm.dicPath.Add(9, frm.TextBoxEQIFld.Text + "\dbstr_jp.txt") '統合後日本語DbStr(最終的にはconf\db_str_en.txtを書き換える)
+        If System.IO.File.Exists(frm.dicPath(CConst.PATH_US)) = False Then Return -1
+        frm.dicPath.Add(CConst.PATH_STRDEF, Application.StartupPath + "\eqstr_jp_base.txt") '製品版日本語EqStr(基準ID管理外)
+        frm.dicPath.Add(CConst.PATH_STRUSER, Application.StartupPath + "\eqstr_jp_user.txt") 'ｶｽﾀﾑ日本語EqStr(ユーザー入力IDによる上書き用)
+        frm.dicPath.Add(CConst.PATH_ATDEF, Application.StartupPath + "\eqstr_jp_baseAT.txt") 'ATｷｰﾜｰﾄﾞ(基準)
+        frm.dicPath.Add(CConst.PATH_ATUSER, Application.StartupPath + "\eqstr_jp_userAT.txt") 'ATｷｰﾜｰﾄﾞ（ユーザー)
+        frm.dicPath.Add(CConst.PATH_JPTEMP, frm.TextBoxEQIFld.Text + "\eqstr_jp_temp.txt") '統合後、未反映ID集約用(最終的にはconf\eqstr_en.txtに統合結果を反映するため不要)
+        frm.dicPath.Add(CConst.PATH_JP, frm.TextBoxEQIFld.Text + "\eqstr_jp.txt") '統合後日本語EqStr(最終的にはconf\eqstr_en.txtを書き換える)
+        frm.dicPath.Add(CConst.PATH_JPBK, frm.TextBoxEQIFld.Text + "\eqstr_jp_back.txt") '上記バックアップ用
+        frm.dicPath.Add(CConst.PATH_USDB, frm.TextBoxEQIFld.Text + "\dbstr_us.txt") '英語版DbStr(原本となるID管理DIC)
+        frm.dicPath.Add(CConst.PATH_JPDB, frm.TextBoxEQIFld.Text + "\dbstr_jp.txt") '統合後日本語DbStr(最終的にはconf\db_str_en.txtを書き換える)
 
 
         ' The first 3 lines of the English file are a header kept in sbHeadderMsg. Base files must
         ' exist, while user files (blChk False) may be absent.
-        rtn = MsgFileRead(frm.dicPath(0), dicEQStr_US, True, 3, frm.sbHeadderMsg) 'IDとメッセージを取得 (原本英語)
+        rtn = MsgFileRead(frm.dicPath(CConst.PATH_US), dicEQStr_US, True, CConst.USMSG_HEADDER_LINE_CNT, frm.sbHeadderMsg) 'IDとメッセージを取得 (原本英語)
         If rtn < 0 Then Return -1
 
-        rtn = MsgFileRead(frm.dicPath(1), dicEQStr_JP_Base, True, 0, frm.sbHeadderMsg) 'IDとメッセージを取得 (製品版日本語)
+        rtn = MsgFileRead(frm.dicPath(CConst.PATH_STRDEF), dicEQStr_JP_Base, True, 0, frm.sbHeadderMsg) 'IDとメッセージを取得 (製品版日本語)
         If rtn < 0 Then Return -1
 
-        rtn = MsgFileRead(frm.dicPath(2), dicEQStr_JP_User, False, 0, frm.sbHeadderMsg) 'IDとメッセージを取得 (ユーザー入力日本語)
+        rtn = MsgFileRead(frm.dicPath(CConst.PATH_STRUSER), dicEQStr_JP_User, False, 0, frm.sbHeadderMsg) 'IDとメッセージを取得 (ユーザー入力日本語)
         If rtn < 0 Then Return -1
 
-        rtn = MsgFileRead(frm.dicPath(3), dicAT_JP_Base, True, 0, frm.sbHeadderMsg) 'IDとメッセージを取得 (製品版AT)
+        rtn = MsgFileRead(frm.dicPath(CConst.PATH_ATDEF), dicAT_JP_Base, True, 0, frm.sbHeadderMsg) 'IDとメッセージを取得 (製品版AT)
         If rtn < 0 Then Return -1
 
-        rtn = MsgFileRead(frm.dicPath(4), dicAT_JP_User, False, 0, frm.sbHeadderMsg) 'IDとメッセージを取得 (ユーザーAT)
+        rtn = MsgFileRead(frm.dicPath(CConst.PATH_ATUSER), dicAT_JP_User, False, 0, frm.sbHeadderMsg) 'IDとメッセージを取得 (ユーザーAT)
         If rtn < 0 Then Return -1
 
         ' Rows come only from English IDs, in ascending order. Translation or keyword IDs with no
@@ -147,26 +147,26 @@ Public Class CLogic
         Next
 
         'グリッドのオートサイズ
-        frm.Dgv.Columns(1).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
-        frm.Dgv.Columns(2).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
-        frm.Dgv.Columns(3).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
+        frm.Dgv.Columns(CConst.COLUMN_PRE).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
+        frm.Dgv.Columns(CConst.COLUMN_AFT).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
+        frm.Dgv.Columns(CConst.COLUMN_AT).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
 
         'IDと英語は編集不可
-        frm.Dgv.Columns(0).ReadOnly = True
-        frm.Dgv.Columns(1).ReadOnly = True
-        frm.Dgv.Columns(2).ReadOnly = False
-        frm.Dgv.Columns(3).ReadOnly = False
+        frm.Dgv.Columns(CConst.COLUMN_ID).ReadOnly = True
+        frm.Dgv.Columns(CConst.COLUMN_PRE).ReadOnly = True
+        frm.Dgv.Columns(CConst.COLUMN_AFT).ReadOnly = False
+        frm.Dgv.Columns(CConst.COLUMN_AT).ReadOnly = False
 
         'nullの場合に表示される文字列
-        frm.Dgv.Columns(2).DefaultCellStyle.NullValue = "（変更前文字列を使用する）"
-        frm.Dgv.Columns(3).DefaultCellStyle.NullValue = "（無し）"
+        frm.Dgv.Columns(CConst.COLUMN_AFT).DefaultCellStyle.NullValue = "（変更前文字列を使用する）"
+        frm.Dgv.Columns(CConst.COLUMN_AT).DefaultCellStyle.NullValue = "（無し）"
 
         '行見出しのサイズをフィットさせる
         frm.Dgv.AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders)
 
         'カラムのサイズをセル内の文字列にフィットさせる
-        frm.Dgv.AutoResizeColumn(0, DataGridViewAutoSizeColumnMode.AllCells)
-        frm.Dgv.AutoResizeColumn(3, DataGridViewAutoSizeColumnMode.DisplayedCells)
+        frm.Dgv.AutoResizeColumn(CConst.COLUMN_ID, DataGridViewAutoSizeColumnMode.AllCells)
+        frm.Dgv.AutoResizeColumn(CConst.COLUMN_AT, DataGridViewAutoSizeColumnMode.DisplayedCells)
 
         Return rtn
     End Function
@@ -234,9 +234,9 @@ Public Class CLogic
     Public Shared Sub TitleUpdate(ByVal frm As FormEQJEstr)
         ' intActionIndex counts applied actions; at 0 the title shows no edit count.
         If frm.intActionIndex = 0 Then
-            frm.Text = "EQJEstr"
+            frm.Text = CConst.FORM_TITLE
         Else
-            frm.Text = String.Format("{0} - [更新:{1}回]", "EQJEstr", frm.intActionIndex)
+            frm.Text = String.Format("{0} - [更新:{1}回]", CConst.FORM_TITLE, frm.intActionIndex)
         End If
     End Sub
 
@@ -249,9 +249,9 @@ Public Class CLogic
             Dim caUndo As CAction = frm.alAction(frm.intActionIndex - 1)
             Dim csd As CEqStrData = frm.alStrList(caUndo.Row)
 
-            If caUndo.Column = 2 Then
+            If caUndo.Column = CConst.COLUMN_AFT Then
                 csd.変更後文字列 = caUndo.Undo
-            ElseIf caUndo.Column = 3 Then
+            ElseIf caUndo.Column = CConst.COLUMN_AT Then
                 csd.ATｷｰﾜｰﾄﾞ = caUndo.Undo
             End If
 
@@ -272,7 +272,7 @@ Public Class CLogic
     Public Shared Sub Redo(ByVal frm As FormEQJEstr)
         Dim caRedo As CAction
         ' Needs a control named "Dgv" placed directly on the form, not nested.
-        Dim ctrl() As Control = frm.Controls.Find("Dgv", False)
+        Dim ctrl() As Control = frm.Controls.Find(CConst.CONTROL_DGV, False)
         Dim Dgv As DataGridView = CType(ctrl(0), DataGridView)
 
         ' Actions from intActionIndex onward are the ones available to redo.
@@ -281,9 +281,9 @@ Public Class CLogic
             caRedo = frm.alAction(frm.intActionIndex)
             Dim csd As CEqStrData = frm.alStrList(caRedo.Row)
 
-            If caRedo.Column = 2 Then
+            If caRedo.Column = CConst.COLUMN_AFT Then
                 csd.変更後文字列 = caRedo.Redo
-            ElseIf caRedo.Column = 3 Then
+            ElseIf caRedo.Column = CConst.COLUMN_AT Then
                 csd.ATｷｰﾜｰﾄﾞ = caRedo.Redo
             End If
 
@@ -327,7 +327,7 @@ Public Class CLogic
         '取り出しが終わったら初期化
         If sb.ToString <> "" Then
             Try
-                System.IO.File.WriteAllText(frm.dicPath(2), sb.ToString)
+                System.IO.File.WriteAllText(frm.dicPath(CConst.PATH_STRUSER), sb.ToString)
             Catch ex As System.Exception
                 MsgBox(ex.Message)
                 ' A failed write returns before the AT file is saved and before the undo history
@@ -336,7 +336,7 @@ Public Class CLogic
             End Try
         Else
             Try
-                System.IO.File.Delete(frm.dicPath(2))
+                System.IO.File.Delete(frm.dicPath(CConst.PATH_STRUSER))
             Catch ex As System.Exception
                 MsgBox(ex.Message)
             End Try
@@ -354,14 +354,14 @@ Public Class CLogic
         '取り出しが終わったら初期化
         If sb.ToString <> "" Then
             Try
-                System.IO.File.WriteAllText(frm.dicPath(4), sb.ToString)
+                System.IO.File.WriteAllText(frm.dicPath(CConst.PATH_ATUSER), sb.ToString)
             Catch ex As System.Exception
                 MsgBox(ex.Message)
                 Return -1
             End Try
         Else
             Try
-                System.IO.File.Delete(frm.dicPath(4))
+                System.IO.File.Delete(frm.dicPath(CConst.PATH_ATUSER))
             Catch ex As System.Exception
                 MsgBox(ex.Message)
             End Try

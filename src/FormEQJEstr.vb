@@ -27,7 +27,7 @@ Public Class FormEQJEstr   'Strings
         ' Until the grid holds its four columns there is no column 3 to resize.
         If Me.Dgv.Columns.Count <> 4 Then Exit Sub
         'リサイズ時に自動列幅合せ
-        Me.Dgv.AutoResizeColumn(3, DataGridViewAutoSizeColumnMode.DisplayedCells)
+        Me.Dgv.AutoResizeColumn(CConst.COLUMN_AT, DataGridViewAutoSizeColumnMode.DisplayedCells)
     End Sub
 
     Private Sub ButtonRefEQFld_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRefEQFld.Click
@@ -117,14 +117,14 @@ Public Class FormEQJEstr   'Strings
         Try
             ' The backup overwrites any earlier one, and a failure here is ignored so a missing
             ' original does not stop the merge.
-            IO.File.Copy(Me.dicPath(6), Me.dicPath(7), True)
+            IO.File.Copy(Me.dicPath(CConst.PATH_JP), Me.dicPath(CConst.PATH_JPBK), True)
         Catch ex As Exception
         End Try
         Me.ProgressBar1.Value += 5
         'FileWrite
         Me.LabelProgress.Text = "一時作業ファイルに書き出しています.."
         Try
-            IO.File.WriteAllText(Me.dicPath(5), strWrite)
+            IO.File.WriteAllText(Me.dicPath(CConst.PATH_JPTEMP), strWrite)
         Catch ex As Exception
             MsgBox(ex.Message)
             CLogic.ClearProgress(Me)
@@ -137,7 +137,7 @@ Public Class FormEQJEstr   'Strings
             ' The text is written to the temporary file first and only then copied over the
             ' target, so a failed copy, such as while EQ holds the file open, leaves the target
             ' untouched.
-            IO.File.Copy(Me.dicPath(5), Me.dicPath(6), True)
+            IO.File.Copy(Me.dicPath(CConst.PATH_JPTEMP), Me.dicPath(CConst.PATH_JP), True)
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & "EQを起動中の場合は終了してから再実行して下さい。")
             CLogic.ClearProgress(Me)
@@ -147,7 +147,7 @@ Public Class FormEQJEstr   'Strings
         '一時作業ファイル削除
         Me.LabelProgress.Text = "一時作業ファイルを削除しています.."
         Try
-            IO.File.Delete(Me.dicPath(5))
+            IO.File.Delete(Me.dicPath(CConst.PATH_JPTEMP))
         Catch ex As Exception
         End Try
         Me.ProgressBar1.Value += 5
@@ -155,7 +155,7 @@ Public Class FormEQJEstr   'Strings
         'dbstr_jpをdbstr_usで上書き
         Me.LabelProgress.Text = "dbstr_us.txtをdbstr_jp.txtに上書きしています.."
         Try
-            IO.File.Copy(Me.dicPath(8), Me.dicPath(9), True)
+            IO.File.Copy(Me.dicPath(CConst.PATH_USDB), Me.dicPath(CConst.PATH_JPDB), True)
         Catch ex As Exception
             MsgBox(ex.Message)
             CLogic.ClearProgress(Me)
@@ -165,7 +165,7 @@ Public Class FormEQJEstr   'Strings
 
         Me.LabelProgress.Text = "処理完了"
         Me.ProgressBar1.Value = 100
-        MsgBox("処理が完了しました。" & vbCrLf & vbCrLf & "-----出力ファイル-----" & vbCrLf & Me.dicPath(6) & vbCrLf & Me.dicPath(9))
+        MsgBox("処理が完了しました。" & vbCrLf & vbCrLf & "-----出力ファイル-----" & vbCrLf & Me.dicPath(CConst.PATH_JP) & vbCrLf & Me.dicPath(CConst.PATH_JPDB))
         CLogic.ClearProgress(Me)
     End Sub
 
@@ -179,22 +179,22 @@ Public Class FormEQJEstr   'Strings
 
         rcText = e.CellBounds   '描画矩形の座標とサイズ
 
-        If (e.ColumnIndex < 2) Or e.RowIndex < 0 Then Exit Sub
+        If (e.ColumnIndex < CConst.COLUMN_AFT) Or e.RowIndex < 0 Then Exit Sub
 
         '背景色(Style)DefaultCellStyleからの分岐処理
         'CellTagにはobjがセットされている
-        If (e.ColumnIndex = 2 And CType(Me.alStrList.Item(e.RowIndex), CEqStrData).blStrModFlg) Or _
-           (e.ColumnIndex = 3 And CType(Me.alStrList.Item(e.RowIndex), CEqStrData).blAtModFlg) Then
+        If (e.ColumnIndex = CConst.COLUMN_AFT And CType(Me.alStrList.Item(e.RowIndex), CEqStrData).blStrModFlg) Or _
+           (e.ColumnIndex = CConst.COLUMN_AT And CType(Me.alStrList.Item(e.RowIndex), CEqStrData).blAtModFlg) Then
             'CustomCellStyle判定
-            If (e.ColumnIndex = 2 And CType(Me.alStrList.Item(e.RowIndex), CEqStrData).変更後文字列 Is Nothing) Or _
-               (e.ColumnIndex = 3 And CType(Me.alStrList.Item(e.RowIndex), CEqStrData).ATｷｰﾜｰﾄﾞ Is Nothing) Then
+            If (e.ColumnIndex = CConst.COLUMN_AFT And CType(Me.alStrList.Item(e.RowIndex), CEqStrData).変更後文字列 Is Nothing) Or _
+               (e.ColumnIndex = CConst.COLUMN_AT And CType(Me.alStrList.Item(e.RowIndex), CEqStrData).ATｷｰﾜｰﾄﾞ Is Nothing) Then
                 dgvcs = Me.dgvcsCustomizedNothing
             Else
                 dgvcs = Me.dgvcsCustomized
             End If
         Else
-            If (e.ColumnIndex = 2 And CType(Me.alStrList.Item(e.RowIndex), CEqStrData).変更後文字列 Is Nothing) Or _
-               (e.ColumnIndex = 3 And CType(Me.alStrList.Item(e.RowIndex), CEqStrData).ATｷｰﾜｰﾄﾞ Is Nothing) Then
+            If (e.ColumnIndex = CConst.COLUMN_AFT And CType(Me.alStrList.Item(e.RowIndex), CEqStrData).変更後文字列 Is Nothing) Or _
+               (e.ColumnIndex = CConst.COLUMN_AT And CType(Me.alStrList.Item(e.RowIndex), CEqStrData).ATｷｰﾜｰﾄﾞ Is Nothing) Then
                 dgvcs = Me.dgvcsNothing
             Else
                 dgvcs = Me.Dgv.DefaultCellStyle
@@ -255,7 +255,7 @@ Public Class FormEQJEstr   'Strings
         If (e.ColumnIndex < 0) Or e.RowIndex < 0 Then Exit Sub
 
         '変更後文字列対象
-        If e.ColumnIndex = 2 And CType(Me.alStrList.Item(e.RowIndex), CEqStrData).blStrModFlg Then
+        If e.ColumnIndex = CConst.COLUMN_AFT And CType(Me.alStrList.Item(e.RowIndex), CEqStrData).blStrModFlg Then
             dgvc = Me.Dgv.Item(e.ColumnIndex, e.RowIndex)
             objTemp = dgvc.Value
             e.ToolTipText = "＜標準文字列＞" + vbCrLf + _
@@ -264,7 +264,7 @@ Public Class FormEQJEstr   'Strings
                             CLogic.GetString(objTemp)
             dgvc.Value = objTemp            'NOTHINGはSelectで 破壊されるので復元
             'ToolTip for ATｷｰﾜｰﾄﾞ
-        ElseIf (e.ColumnIndex = 3 And CType(Me.alStrList.Item(e.RowIndex), CEqStrData).blAtModFlg) Then
+        ElseIf (e.ColumnIndex = CConst.COLUMN_AT And CType(Me.alStrList.Item(e.RowIndex), CEqStrData).blAtModFlg) Then
             Dim dgvc2 As DataGridViewCell = Me.Dgv.Item(e.ColumnIndex, e.RowIndex)
             Dim objTemp2 As Object = dgvc2.Value
             e.ToolTipText = "＜標準文字列＞" + vbCrLf + _
@@ -285,10 +285,10 @@ Public Class FormEQJEstr   'Strings
         If Me.Dgv.CurrentCell Is Nothing Then Exit Sub
 
         '変更後文字列:2, ATｷｰﾜｰﾄﾞ:3
-        If e.ColumnIndex = 2 Then
+        If e.ColumnIndex = CConst.COLUMN_AFT Then
             strBefore = CType(Me.alStrList.Item(e.RowIndex), CEqStrData).GetOldStr
             strAfter = CType(Me.alStrList.Item(e.RowIndex), CEqStrData).変更後文字列
-        ElseIf e.ColumnIndex = 3 Then
+        ElseIf e.ColumnIndex = CConst.COLUMN_AT Then
             strBefore = CType(Me.alStrList.Item(e.RowIndex), CEqStrData).GetOldAt
             strAfter = CType(Me.alStrList.Item(e.RowIndex), CEqStrData).ATｷｰﾜｰﾄﾞ
         Else
@@ -313,7 +313,7 @@ Public Class FormEQJEstr   'Strings
         ' Redo is Ctrl+U, matching the menu's shortcut text.
         ' Paste, Delete and cut, like the menus, act only on a current 変更後文字列 or ATｷｰﾜｰﾄﾞ cell.
         Dim blEditable As Boolean = Not Me.Dgv.CurrentCell Is Nothing _
-                AndAlso (Me.Dgv.CurrentCell.ColumnIndex = 2 Or Me.Dgv.CurrentCell.ColumnIndex = 3)
+                AndAlso (Me.Dgv.CurrentCell.ColumnIndex = CConst.COLUMN_AFT Or Me.Dgv.CurrentCell.ColumnIndex = CConst.COLUMN_AT)
         If (e.Modifiers And Keys.Control) = Keys.Control And e.KeyCode = Keys.V Then  '貼り付け
             If blEditable Then CLogic.PasteCellValue(Me.Dgv)
         ElseIf e.KeyCode = Keys.Delete Then                                         '削除
@@ -346,26 +346,26 @@ Public Class FormEQJEstr   'Strings
         e.ContextMenuStrip = Me.ContextMenuStrip1
         'Enabledの初期化　及び 　モードにそった設定
         ' 0:切り取り 1:コピー 2:貼り付け 3:削除  5:標準文字列に戻す
-        e.ContextMenuStrip.Items(0).Enabled = False
-        e.ContextMenuStrip.Items(2).Enabled = False
-        e.ContextMenuStrip.Items(3).Enabled = False
-        e.ContextMenuStrip.Items(5).Enabled = False
+        e.ContextMenuStrip.Items(CConst.CMENU_CUT).Enabled = False
+        e.ContextMenuStrip.Items(CConst.CMENU_PASTE).Enabled = False
+        e.ContextMenuStrip.Items(CConst.CMENU_DEL).Enabled = False
+        e.ContextMenuStrip.Items(CConst.CMENU_TODEFAULT).Enabled = False
 
         '変更後文字列orAT_KWすなわち、50字&10字移行は選択不可
-        If e.ColumnIndex = 2 Or e.ColumnIndex = 3 Then
+        If e.ColumnIndex = CConst.COLUMN_AFT Or e.ColumnIndex = CConst.COLUMN_AT Then
             '貼り付け
-            e.ContextMenuStrip.Items(2).Enabled = True
+            e.ContextMenuStrip.Items(CConst.CMENU_PASTE).Enabled = True
         End If
-        If e.ColumnIndex = 2 And Not CType(Me.alStrList.Item(e.RowIndex), CEqStrData).変更後文字列 Is Nothing _
-           Or e.ColumnIndex = 3 And Not CType(Me.alStrList.Item(e.RowIndex), CEqStrData).ATｷｰﾜｰﾄﾞ Is Nothing Then
+        If e.ColumnIndex = CConst.COLUMN_AFT And Not CType(Me.alStrList.Item(e.RowIndex), CEqStrData).変更後文字列 Is Nothing _
+           Or e.ColumnIndex = CConst.COLUMN_AT And Not CType(Me.alStrList.Item(e.RowIndex), CEqStrData).ATｷｰﾜｰﾄﾞ Is Nothing Then
             '切り取り 削除
-            e.ContextMenuStrip.Items(0).Enabled = True
-            e.ContextMenuStrip.Items(3).Enabled = True
+            e.ContextMenuStrip.Items(CConst.CMENU_CUT).Enabled = True
+            e.ContextMenuStrip.Items(CConst.CMENU_DEL).Enabled = True
         End If
-        If e.ColumnIndex = 2 And CType(Me.alStrList.Item(e.RowIndex), CEqStrData).blStrModFlg _
-           Or e.ColumnIndex = 3 And CType(Me.alStrList.Item(e.RowIndex), CEqStrData).blAtModFlg Then
+        If e.ColumnIndex = CConst.COLUMN_AFT And CType(Me.alStrList.Item(e.RowIndex), CEqStrData).blStrModFlg _
+           Or e.ColumnIndex = CConst.COLUMN_AT And CType(Me.alStrList.Item(e.RowIndex), CEqStrData).blAtModFlg Then
             '標準文字列に戻す
-            e.ContextMenuStrip.Items(5).Enabled = True
+            e.ContextMenuStrip.Items(CConst.CMENU_TODEFAULT).Enabled = True
         End If
 
     End Sub
@@ -401,10 +401,10 @@ Public Class FormEQJEstr   'Strings
         'CurrentColumn & Row
         cest = CType(Me.alStrList.Item(Me.Dgv.CurrentCell.RowIndex), CEqStrData)
 
-        If Me.Dgv.CurrentCell.ColumnIndex = 2 Then
+        If Me.Dgv.CurrentCell.ColumnIndex = CConst.COLUMN_AFT Then
             '変更後文字列
             Me.Dgv.CurrentCell.Value = cest.GetBaseStr    '標準文字列に置換
-        ElseIf Me.Dgv.CurrentCell.ColumnIndex = 3 Then
+        ElseIf Me.Dgv.CurrentCell.ColumnIndex = CConst.COLUMN_AT Then
             'ATワード
             Me.Dgv.CurrentCell.Value = cest.GetBaseAt
         End If
@@ -430,7 +430,7 @@ Public Class FormEQJEstr   'Strings
         ' A nonzero history index is taken as unsaved changes; after undoing back to 0 there is no
         ' prompt.
         If Me.intActionIndex > 0 Then
-            ret = MessageBox.Show("「変更後文字列」又は「ATｷｰﾜｰﾄﾞ」が更新されています。保存しますか？", "EQJEstr - 終了確認", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
+            ret = MessageBox.Show("「変更後文字列」又は「ATｷｰﾜｰﾄﾞ」が更新されています。保存しますか？", CConst.FORM_TITLE & " - 終了確認", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = Windows.Forms.DialogResult.Yes Then    '保存
                 CLogic.SaveCustom(Me)
             ElseIf ret = Windows.Forms.DialogResult.Cancel Then
@@ -456,17 +456,17 @@ Public Class FormEQJEstr   'Strings
 
         If Me.Dgv.Focused And Not Me.Dgv.CurrentCell Is Nothing Then
             Me.編集_コピーToolStripMenuItem.Enabled = True
-            If Me.Dgv.CurrentCell.ColumnIndex = 2 Or Me.Dgv.CurrentCell.ColumnIndex = 3 Then
+            If Me.Dgv.CurrentCell.ColumnIndex = CConst.COLUMN_AFT Or Me.Dgv.CurrentCell.ColumnIndex = CConst.COLUMN_AT Then
                 Me.編集_貼り付けToolStripMenuItem.Enabled = True
             End If
-            If Me.Dgv.CurrentCell.ColumnIndex = 2 And Not CType(Me.alStrList.Item(Me.Dgv.CurrentCell.RowIndex), CEqStrData).変更後文字列 Is Nothing _
-                Or Me.Dgv.CurrentCell.ColumnIndex = 3 And Not CType(Me.alStrList.Item(Me.Dgv.CurrentCell.RowIndex), CEqStrData).ATｷｰﾜｰﾄﾞ Is Nothing Then
+            If Me.Dgv.CurrentCell.ColumnIndex = CConst.COLUMN_AFT And Not CType(Me.alStrList.Item(Me.Dgv.CurrentCell.RowIndex), CEqStrData).変更後文字列 Is Nothing _
+                Or Me.Dgv.CurrentCell.ColumnIndex = CConst.COLUMN_AT And Not CType(Me.alStrList.Item(Me.Dgv.CurrentCell.RowIndex), CEqStrData).ATｷｰﾜｰﾄﾞ Is Nothing Then
                 '切り取り 削除
                 Me.編集_切り取りToolStripMenuItem.Enabled = True
                 Me.編集_削除ToolStripMenuItem.Enabled = True
             End If
-            If Me.Dgv.CurrentCell.ColumnIndex = 2 And CType(Me.alStrList.Item(Me.Dgv.CurrentCell.RowIndex), CEqStrData).blStrModFlg _
-                Or Me.Dgv.CurrentCell.ColumnIndex = 3 And CType(Me.alStrList.Item(Me.Dgv.CurrentCell.RowIndex), CEqStrData).blAtModFlg Then
+            If Me.Dgv.CurrentCell.ColumnIndex = CConst.COLUMN_AFT And CType(Me.alStrList.Item(Me.Dgv.CurrentCell.RowIndex), CEqStrData).blStrModFlg _
+                Or Me.Dgv.CurrentCell.ColumnIndex = CConst.COLUMN_AT And CType(Me.alStrList.Item(Me.Dgv.CurrentCell.RowIndex), CEqStrData).blAtModFlg Then
                 '標準文字列に戻す
                 Me.編集_標準文字列に戻すToolStripMenuItem.Enabled = True
             End If
